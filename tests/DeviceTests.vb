@@ -1,0 +1,126 @@
+Imports E_Terminal.My
+
+''' <summary>
+''' Connect, Read Events and Read Parameters through MainForm and the device stand-in.
+''' </summary>
+Public Class DeviceTests
+
+    Private Shared ReadOnly Records As String() = {
+        "0001  12.03.2025  08:00:00  Z01".PadRight(46) & "Power on".PadRight(25) & " code 0100",
+        "0002  12.03.2025  08:01:00  Z02".PadRight(46) & "Alarm".PadRight(25) & " code 0101",
+        "0003  12.03.2025  08:02:00  Z01".PadRight(46) & "Power on".PadRight(25) & " code 0102"}
+
+    Private Shared ReadOnly Parameters As String() = {"Serial number : 20250412", "Zones : 4"}
+
+    Private Shared Function Row(ByVal main As E_Terminal.MainForm, ByVal index As Integer) As String
+        Return New String(main.buffer, index * E_Terminal.MainForm.COLNUM, E_Terminal.MainForm.COLNUM)
+    End Function
+
+    Private Shared Sub Connect(ByVal main As E_Terminal.MainForm, ByVal device As String, ByVal port As String, ByVal rate As String)
+        WhenShown(Of E_Terminal.SettingDialog)(Sub(f)
+                                                   f.ComboBox1.Text = device
+                                                   f.ComboBox2.Text = port
+                                                   f.ComboBox3.SelectedItem = rate
+                                                   f.OK_Button.PerformClick()
+                                               End Sub)
+        main.ConnectToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub Terminal_DrawsDeviceScreenSendsKeysAndDisconnects()
+        Using device As New Device({}, {})
+            Run(Sub()
+                    Dim main = MyProject.Forms.MainForm
+                    main.Show()
+                    Connect(main, "BeCOMS", device.Link, "Default")
+                    WaitFor(Function() Row(main, 8).StartsWith("  Select: "))
+                    Assert.Equal("Device menu", Row(main, 0).TrimEnd())
+                    Assert.Equal("  2       Event history", Row(main, 3).TrimEnd())
+                    Assert.Equal(9600, main.SerialPort1.BaudRate)
+                    Assert.False(main.ConnectToolStripMenuItem.Enabled Or main.ReadHistoryToolStripMenuItem.Enabled Or main.ReadParameterToolStripMenuItem.Enabled)
+
+                    ' A key typed in the window goes to the device, and only its echo is drawn.
+                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs("x"c)})
+                    WaitFor(Function() Row(main, 8).StartsWith("  Select: x"))
+
+                    main.DisconnectToolStripMenuItem.PerformClick()
+                    Assert.False(main.SerialPort1.IsOpen)
+                    WaitFor(Function() Not main.bgThread1.IsBusy)
+                    Assert.Equal(New String(" "c, main.buffer.Length), New String(main.buffer))
+                    Assert.True(main.ConnectToolStripMenuItem.Enabled And main.ReadHistoryToolStripMenuItem.Enabled And main.ReadParameterToolStripMenuItem.Enabled)
+
+                    Connect(main, "SiCOMS", device.Link, "19200")
+                    Assert.True(main.SerialPort1.IsOpen)
+                    Assert.Equal(19200, main.SerialPort1.BaudRate)
+                    main.DisconnectToolStripMenuItem.PerformClick()
+                End Sub)
+        End Using
+    End Sub
+
+    Private Shared Sub Login(ByVal device As String, ByVal port As String)
+        WhenShown(Of E_Terminal.SettingDialog2)(Sub(f)
+                                                    f.ComboBox1.Text = device
+                                                    f.ComboBox2.Text = port
+                                                    f.CheckBox1.Checked = True
+                                                    f.OK_Button.PerformClick()
+                                                End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("BeCOMS")>
+    <InlineData("SiCOMS")>
+    <InlineData("OQComs")>
+    <InlineData("CAN_Interface")>
+    <InlineData("SiCOMS_CAN")>
+    Public Sub ReadEvents_ShowsEachRecordOfTheDevice(ByVal name As String)
+        Dim shown As String() = Nothing, logs As String() = Nothing
+        Dim labels As String() = Nothing
+        Using device As New Device(Records, Parameters)
+            Run(Sub()
+                    Dim main = MyProject.Forms.MainForm
+                    main.Show()
+                    Login(name, device.Link)
+                    WhenShown(Of E_Terminal.EventForm)(Sub(f)
+                                                           shown = f.RichTextBox1.Lines
+                                                           labels = {f.ToolStripStatusLabel_records.Text, f.ToolStripStatusLabel1.Text, CStr(f.SaveAsToolStripMenuItem.Enabled)}
+                                                           f.Close()
+                                                       End Sub, Function(f) f.FilterToolStripMenuItem.Enabled)
+                    main.ReadHistoryToolStripMenuItem.PerformClick()
+                    logs = main.logs.Cast(Of String).ToArray()
+                End Sub)
+        End Using
+        Assert.Equal(Records.Concat({""}), shown)
+        Assert.Equal({"Records: 3", "Receiving complete !", "True"}, labels)
+        Assert.Equal(Records, logs)
+    End Sub
+
+    ''' <summary>
+    ''' CAN_Interface selects its parameters with 6, the key of its event history too, so the
+    ''' stand-in answers it with the event list.
+    ''' </summary>
+    <Theory>
+    <InlineData("BeCOMS", False)>
+    <InlineData("SiCOMS", False)>
+    <InlineData("OQComs", False)>
+    <InlineData("CAN_Interface", True)>
+    <InlineData("SiCOMS_CAN", False)>
+    Public Sub ReadParameters_ShowsEachLineOfTheDevice(ByVal name As String, ByVal eventKey As Boolean)
+        Dim shown As String() = Nothing
+        Dim saveAs As Boolean
+        Using device As New Device(Records, Parameters)
+            Run(Sub()
+                    Dim main = MyProject.Forms.MainForm
+                    main.Show()
+                    Login(name, device.Link)
+                    WhenShown(Of E_Terminal.ParameterForm)(Sub(f)
+                                                               shown = f.RichTextBox1.Lines
+                                                               saveAs = f.SaveAsToolStripMenuItem.Enabled
+                                                               f.Close()
+                                                           End Sub, Function(f) f.SaveAsToolStripMenuItem.Enabled)
+                    main.ReadParameterToolStripMenuItem.PerformClick()
+                End Sub)
+        End Using
+        Assert.Equal(If(eventKey, Records, Parameters).Concat({""}), shown)
+        Assert.True(saveAs)
+    End Sub
+End Class
