@@ -99,7 +99,7 @@ Public Class FormTests
     <Fact>
     Public Sub Filter_ListsTypesInFirstSeenOrderAndShowsSelectedTypes()
         Dim listed As String() = Nothing
-        Dim shown, afterCancel As String
+        Dim shown As String = Nothing, afterCancel As String = Nothing
         Run(Sub()
                 Dim events = MyProject.Forms.EventForm
                 MyProject.Forms.MainForm.logs.AddRange(Records)
