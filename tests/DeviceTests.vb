@@ -57,6 +57,34 @@ Public Class DeviceTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Terminal_FollowsEscapeSequencesAndWrapsAtTheBufferEdges()
+        Dim esc As String = Chr(27)
+        Run(Sub()
+                Dim main = MyProject.Forms.MainForm
+                main.Show()
+                ' A cursor address split between two reads is still followed.
+                main.DataReceived("abc" & esc & "[00")
+                main.DataReceived("5;010Hx")
+                Assert.Equal("x", Row(main, 5).Substring(9, 1))
+                main.DataReceived(esc & "[HQ" & esc & "[J")
+                Assert.Equal("Q", Row(main, 0).TrimEnd())
+                Assert.Equal("", Row(main, 5).Trim())
+                ' Past the last column a line goes on at column 0 of the next row.
+                main.DataReceived(New String("w"c, 85))
+                Assert.Equal("Q" & New String("w"c, 84), Row(main, 0))
+                Assert.Equal("w", Row(main, 1).TrimEnd())
+                ' An address past the buffer is clamped to its last row and column; one more
+                ' character wraps to row 0 and blanks the buffer.
+                main.DataReceived(esc & "[999;999Hy")
+                Assert.Equal("y", Row(main, 199).Substring(84))
+                Assert.Equal(175, main.page)
+                main.DataReceived("z")
+                Assert.Equal("z".PadRight(main.buffer.Length), New String(main.buffer))
+                Assert.Equal(0, main.page)
+            End Sub)
+    End Sub
+
     Private Shared Sub Login(ByVal device As String, ByVal port As String)
         WhenShown(Of E_Terminal.SettingDialog2)(Sub(f)
                                                     f.ComboBox1.Text = device
