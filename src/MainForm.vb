@@ -135,11 +135,11 @@ Public Class MainForm
             Dim text As String
             text = SerialPort1.ReadExisting()
 
-            If text <> vbNullString Then
+            If text <> vbNullString Or str <> vbNullString Then
                 str = str & text
                 ' Only one DataReceived call is queued at a time. While the UI thread is still
-                ' applying the previous batch, new text keeps piling up in str and goes out with
-                ' the next post; DataReceived clears updateFlag when it has finished.
+                ' applying the previous batch, new text keeps piling up in str and goes out on the
+                ' first pass after DataReceived has cleared updateFlag, even if nothing more arrives.
                 If updateFlag = False Then
                     updateFlag = True
                     ' BeginInvoke queues the string str refers to at this moment, so clearing str
@@ -206,8 +206,12 @@ Public Class MainForm
                 ElseIf code.Length > 9 Then
                     code = ""
                     comFlag = False
-                    updateFlag = False
-                    Exit Sub
+                End If
+                ' A letter ends a sequence; one that none of the forms above took is dropped, so
+                ' the text after it is drawn.
+                If comFlag And Char.IsLetter(text(i)) Then
+                    code = ""
+                    comFlag = False
                 End If
             Else
                 ' The ESC character itself is never stored in the buffer.
@@ -373,6 +377,9 @@ Public Class MainForm
 
             EventForm.RichTextBox1.Clear()
             EventForm.ShowDialog()
+            ' A read that is still running when the window closes is stopped; it leaves the
+            ' device menu and closes the port.
+            bgThread2.CancelAsync()
         End If
     End Sub
 
@@ -415,6 +422,7 @@ Public Class MainForm
                 SerialPort1.Open()
             Catch exp As Exception
                 MessageBox.Show(exp.ToString())
+                Exit Sub
             End Try
             Thread.Sleep(SleepTime)
 
@@ -716,9 +724,13 @@ end5:
     End Sub
 
     ''' <summary>
-    ''' Filter and SaveAs become available once the worker has ended, whatever the outcome.
+    ''' Filter and SaveAs become available once the worker has ended, whatever the outcome; an error
+    ''' that ended it is shown.
     ''' </summary>
     Private Sub bgThread2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgThread2.RunWorkerCompleted
+        If Not e.Error Is Nothing Then
+            MessageBox.Show(e.Error.Message)
+        End If
         EventForm.FilterToolStripMenuItem.Enabled = True
         EventForm.SaveAsToolStripMenuItem.Enabled = True
 
@@ -783,6 +795,7 @@ end5:
                 g.DrawString(buffer(i), f, Brushes.Black, x, y)
             End If
         Next
+        f.Dispose()
 
     End Sub
 
@@ -818,6 +831,7 @@ end5:
 
             ParameterForm.RichTextBox1.Clear()
             ParameterForm.ShowDialog()
+            bgThread3.CancelAsync()
         End If
     End Sub
 
@@ -853,6 +867,7 @@ end5:
                 SerialPort1.Open()
             Catch exp As Exception
                 MessageBox.Show(exp.ToString())
+                Exit Sub
             End Try
             Thread.Sleep(SleepTime)
 
@@ -1139,7 +1154,7 @@ end3:
     Private Sub bgThread3_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgThread3.RunWorkerCompleted
         ' SaveAs is enabled only when the read finished without error or cancellation.
         If Not e.Error Is Nothing Then
-            'error
+            MessageBox.Show(e.Error.Message)
         ElseIf e.Cancelled Then
 
         Else

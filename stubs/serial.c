@@ -4,10 +4,11 @@
  *   TIOCMBIS and TIOCMBIC with ENOTTY and SerialPort.Open fails. Those four are answered with
  *   success where the real ioctl fails with ENOTTY (TIOCMGET reports no line set); every other
  *   ioctl is passed on unchanged.
- * - Closing a port: Mono's SerialPort waits in poll() before each read, and closing the port from
- *   another thread does not end that wait, so a reader blocked in ReadExisting never sees the
- *   port closed. A poll() on one terminal waits in slices of 100 ms, so the next slice finds the
- *   port closed; every other poll() is passed on unchanged.
+ * - Reading: ReadExisting returns at once with what has arrived, or nothing, where Windows runs
+ *   the program, but Mono's SerialPort waits in poll() for input before each read, so a reader
+ *   never sees a quiet line, nor the port closed from another thread. A poll() for input on one
+ *   terminal waits at most 100 ms and then reports the terminal readable, so ReadExisting returns
+ *   what has arrived, or nothing; every other poll() is passed on unchanged.
  * Build: gcc -shared -fPIC -o libserial.so serial.c -ldl */
 #define _GNU_SOURCE
 #include <dlfcn.h>
@@ -42,18 +43,16 @@ int ioctl(int fd, unsigned long request, ...)
 int poll(struct pollfd *fds, nfds_t nfds, int timeout)
 {
     static int (*real_poll)(struct pollfd *, nfds_t, int);
-    int slice, result;
+    int result;
 
     if (!real_poll)
         real_poll = (int (*)(struct pollfd *, nfds_t, int))dlsym(RTLD_NEXT, "poll");
-    if (nfds != 1 || !isatty(fds[0].fd))
+    if (nfds != 1 || !isatty(fds[0].fd) || !(fds[0].events & POLLIN))
         return real_poll(fds, nfds, timeout);
-    for (;;) {
-        slice = (timeout < 0 || timeout > 100) ? 100 : timeout;
-        result = real_poll(fds, nfds, slice);
-        if (result != 0 || slice == timeout)
-            return result;
-        if (timeout > 0)
-            timeout -= slice;
+    result = real_poll(fds, nfds, (timeout < 0 || timeout > 100) ? 100 : timeout);
+    if (result == 0 && timeout != 0) {
+        fds[0].revents = POLLIN;
+        return 1;
     }
+    return result;
 }

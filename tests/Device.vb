@@ -19,6 +19,13 @@ Friend NotInheritable Class Device
         stand_in.StandardOutput.ReadLine()
     End Sub
 
+    ''' <summary>
+    ''' Stops the stand-in, so that the device answers nothing from then on.
+    ''' </summary>
+    Sub Pause()
+        Process.Start("kill", "-STOP " & stand_in.Id).WaitForExit()
+    End Sub
+
     Sub Dispose() Implements IDisposable.Dispose
         stand_in.Kill()
         stand_in.WaitForExit()

@@ -42,6 +42,14 @@ Public Class DeviceTests
                     ' A key typed in the window goes to the device, and only its echo is drawn.
                     GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs("x"c)})
                     WaitFor(Function() Row(main, 8).StartsWith("  Select: x"))
+                    ' An echo that comes while the previous batch is still being applied is drawn
+                    ' once that batch is done, though the device stays quiet after it.
+                    main.updateFlag = True
+                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs("y"c)})
+                    Dim pending As Reflection.FieldInfo = GetType(E_Terminal.MainForm).GetField("str", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    WaitFor(Function() CStr(pending.GetValue(main)) = "y")
+                    main.updateFlag = False
+                    WaitFor(Function() Row(main, 8).StartsWith("  Select: xy"))
 
                     main.DisconnectToolStripMenuItem.PerformClick()
                     Assert.False(main.SerialPort1.IsOpen)
@@ -82,7 +90,38 @@ Public Class DeviceTests
                 main.DataReceived("z")
                 Assert.Equal("z".PadRight(main.buffer.Length), New String(main.buffer))
                 Assert.Equal(0, main.page)
+                ' A sequence that none of the forms takes is dropped at its letter, or after ten
+                ' characters, and the rest of the read is drawn.
+                main.DataReceived(esc & "[Kcd" & esc & "[012345678ef")
+                Assert.Equal("zcdef", Row(main, 0).TrimEnd())
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Closing the window of a read that the device leaves unanswered stops the read, which then
+    ''' leaves the device menu and closes the port.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Read_StopsWhenItsWindowIsClosed(ByVal parameterRead As Boolean)
+        Using device As New Device(Records, Parameters)
+            Run(Sub()
+                    Dim main = MyProject.Forms.MainForm
+                    main.Show()
+                    Login("SiCOMS", device.Link)
+                    device.Pause()
+                    If parameterRead Then
+                        WhenShown(Of E_Terminal.ParameterForm)(Sub(f) f.Close(), Function(f) f.ToolStripStatusLabel1.Text = "Reading...")
+                        main.ReadParameterToolStripMenuItem.PerformClick()
+                    Else
+                        WhenShown(Of E_Terminal.EventForm)(Sub(f) f.Close(), Function(f) f.ToolStripStatusLabel1.Text = "Reading...")
+                        main.ReadHistoryToolStripMenuItem.PerformClick()
+                    End If
+                    WaitFor(Function() Not (main.bgThread2.IsBusy Or main.bgThread3.IsBusy))
+                    Assert.False(main.SerialPort1.IsOpen)
+                End Sub)
+        End Using
     End Sub
 
     Private Shared Sub Login(ByVal device As String, ByVal port As String)
