@@ -16,6 +16,13 @@ Public Class DeviceTests
         Return New String(main.buffer, index * E_Terminal.MainForm.COLNUM, E_Terminal.MainForm.COLNUM)
     End Function
 
+    ''' <summary>
+    ''' Types key into the main window, as a key press there does.
+    ''' </summary>
+    Private Shared Sub TypeKey(ByVal main As E_Terminal.MainForm, ByVal key As Char)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs(key)})
+    End Sub
+
     Private Shared Sub Connect(ByVal main As E_Terminal.MainForm, ByVal device As String, ByVal port As String, ByVal rate As String)
         WhenShown(Of E_Terminal.SettingDialog)(Sub(f)
                                                    f.ComboBox1.Text = device
@@ -40,12 +47,12 @@ Public Class DeviceTests
                     Assert.False(main.ConnectToolStripMenuItem.Enabled Or main.ReadHistoryToolStripMenuItem.Enabled Or main.ReadParameterToolStripMenuItem.Enabled)
 
                     ' A key typed in the window goes to the device, and only its echo is drawn.
-                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs("x"c)})
+                    TypeKey(main, "x"c)
                     WaitFor(Function() Row(main, 8).StartsWith("  Select: x"))
                     ' An echo that comes while the previous batch is still being applied is drawn
                     ' once that batch is done, though the device stays quiet after it.
                     main.updateFlag = True
-                    GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {New KeyPressEventArgs("y"c)})
+                    TypeKey(main, "y"c)
                     Dim pending As Reflection.FieldInfo = GetType(E_Terminal.MainForm).GetField("str", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     WaitFor(Function() CStr(pending.GetValue(main)) = "y")
                     main.updateFlag = False
