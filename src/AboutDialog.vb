@@ -6,7 +6,7 @@ Public Class AboutDialog
     ''' <summary>
     ''' Replaces the designer texts, so name, version and date shown always come from MainForm.
     ''' </summary>
-    Private Sub AboutDialogForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub AboutDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label_pname.Text = MainForm.sname
         Label_ver.Text = "Version " + MainForm.sversion
         Label_date.Text = MainForm.sdate

@@ -321,7 +321,7 @@ Public Class MainForm
     ''' Every typed character goes straight to the device while a port is open. Nothing is echoed
     ''' locally, so screen text comes only from the device.
     ''' </summary>
-    Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub MainForm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 
         Dim value(0) As Char
         If SerialPort1.IsOpen Then
@@ -809,7 +809,7 @@ end5:
     ''' The Win32 caret belongs to the focused window, so it is created on focus and destroyed on
     ''' focus loss, but only while the terminal reader runs.
     ''' </summary>
-    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+    Private Sub MainForm_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         If bgThread1.IsBusy = True Then
             CreateCaret(DrawingPanel1.Handle, IntPtr.Zero, 8, 17)
             ShowCaret(DrawingPanel1.Handle)
@@ -817,7 +817,7 @@ end5:
 
     End Sub
 
-    Private Sub Form1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    Private Sub MainForm_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
         If bgThread1.IsBusy = True Then
             DestroyCaret()
         End If
@@ -1170,7 +1170,7 @@ end3:
     ''' <summary>
     ''' Fills the buffer with spaces before the first paint.
     ''' </summary>
-    Private Sub mainformForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = "elridor GmbH - " + sname + " " + sversion
 
         ClearBuffer(0, 0)
