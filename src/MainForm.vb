@@ -31,8 +31,8 @@ Public Class MainForm
     Private C_a() As Byte = {&H61}
     'Variables
     Public buffer(ROWNUM * COLNUM - 1) As Char
-    Dim str As String = ""
-    Dim str1 As String = ""
+    Dim received As String = ""
+    Dim line As String = ""
     Dim comFlag As Boolean = False
     Public updateFlag As Boolean = False
     Dim code As String = ""
@@ -135,17 +135,18 @@ Public Class MainForm
             Dim text As String
             text = SerialPort1.ReadExisting()
 
-            If text <> vbNullString Or str <> vbNullString Then
-                str = str & text
+            If text <> vbNullString Or received <> vbNullString Then
+                received = received & text
                 ' Only one DataReceived call is queued at a time. While the UI thread is still
-                ' applying the previous batch, new text keeps piling up in str and goes out on the
-                ' first pass after DataReceived has cleared updateFlag, even if nothing more arrives.
+                ' applying the previous batch, new text keeps piling up in received and goes out on
+                ' the first pass after DataReceived has cleared updateFlag, even if nothing more
+                ' arrives.
                 If updateFlag = False Then
                     updateFlag = True
-                    ' BeginInvoke queues the string str refers to at this moment, so clearing str
-                    ' afterwards does not touch the queued text.
-                    Me.BeginInvoke(DataReceivedEVENTHandler, str) 'Invoke UI handler to update data
-                    str = ""
+                    ' BeginInvoke queues the string received refers to at this moment, so clearing
+                    ' received afterwards does not touch the queued text.
+                    Me.BeginInvoke(DataReceivedEVENTHandler, received) 'Invoke UI handler to update data
+                    received = ""
                 End If
             End If
             If bgThread1.CancellationPending Then 'Check for cancellation
@@ -590,31 +591,31 @@ Public Class MainForm
             Me.BeginInvoke(ReadStatusEventHandler, "Reading...")
             Me.BeginInvoke(EventUpdateStatusEventHandler, "Reading...")
         End If
-        str1 = ""
+        line = ""
         datacnt = 0
         ' A CR ends a record and LF is ignored. A line containing "ESC" marks the end of the list
         ' and is not recorded. After three records the counter shows "Records: 3".
         Do
-            str = SerialPort1.ReadExisting()
-            For i As Integer = 0 To str.Length - 1
-                If str(i) = vbCr Then
+            received = SerialPort1.ReadExisting()
+            For i As Integer = 0 To received.Length - 1
+                If received(i) = vbCr Then
 
-                    If str1.Contains("ESC") Then GoTo end5
-                    Me.BeginInvoke(ReadEventHandler, str1)
+                    If line.Contains("ESC") Then GoTo end5
+                    Me.BeginInvoke(ReadEventHandler, line)
                     datacnt += 1
                     Dim datacntstr As String = CStr(datacnt)
                     Me.BeginInvoke(DataEventUpdateNumberEVENTHandler, datacntstr)
 
-                    str1 = ""
-                ElseIf str(i) = vbLf Then
+                    line = ""
+                ElseIf received(i) = vbLf Then
                 Else
 
-                    str1 += str(i)
+                    line += received(i)
                 End If
             Next
 
             ' Also checked here, because the end marker may arrive without a trailing CR.
-            If str1.Contains("ESC") Then
+            If line.Contains("ESC") Then
                 Exit Do
             End If
 
@@ -1032,26 +1033,26 @@ end5:
 
         ' Same line rule as the event read: CR ends a line, LF is dropped, and a line containing
         ' "ESC" stops the read.
-        str1 = ""
+        line = ""
         Do
             'Read
-            str = SerialPort1.ReadExisting()
-            For i = 0 To str.Length - 1
-                If str(i) = vbCr Then
+            received = SerialPort1.ReadExisting()
+            For i = 0 To received.Length - 1
+                If received(i) = vbCr Then
 
                     'Display
-                    If str1.Contains("ESC") Then GoTo end3
-                    Me.BeginInvoke(ReadParameterEventHandler, str1)
+                    If line.Contains("ESC") Then GoTo end3
+                    Me.BeginInvoke(ReadParameterEventHandler, line)
 
-                    str1 = ""
-                ElseIf str(i) = vbLf Then
+                    line = ""
+                ElseIf received(i) = vbLf Then
                 Else
-                    str1 += str(i)
+                    line += received(i)
                 End If
             Next
 
 
-            If str1.Contains("ESC") Then
+            If line.Contains("ESC") Then
                 Exit Do
             End If
 

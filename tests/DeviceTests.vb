@@ -53,7 +53,7 @@ Public Class DeviceTests
                     ' once that batch is done, though the device stays quiet after it.
                     main.updateFlag = True
                     TypeKey(main, "y"c)
-                    Dim pending As Reflection.FieldInfo = GetType(E_Terminal.MainForm).GetField("str", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Dim pending As Reflection.FieldInfo = GetType(E_Terminal.MainForm).GetField("received", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     WaitFor(Function() CStr(pending.GetValue(main)) = "y")
                     main.updateFlag = False
                     WaitFor(Function() Row(main, 8).StartsWith("  Select: xy"))
