@@ -129,7 +129,7 @@ Public Class MainForm
 
 
     Private Sub bgThread1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgThread1.DoWork
-        Dim DataReceivedEVENTHandler = New DataReceivedHandler(AddressOf DataReceived)
+        Dim DataReceivedEventHandler = New DataReceivedHandler(AddressOf DataReceived)
 
         Do
             Dim text As String
@@ -145,7 +145,7 @@ Public Class MainForm
                     updateFlag = True
                     ' BeginInvoke queues the string received refers to at this moment, so clearing
                     ' received afterwards does not touch the queued text.
-                    Me.BeginInvoke(DataReceivedEVENTHandler, received) 'Invoke UI handler to update data
+                    Me.BeginInvoke(DataReceivedEventHandler, received) 'Invoke UI handler to update data
                     received = ""
                 End If
             End If
@@ -397,7 +397,7 @@ Public Class MainForm
         Dim ReadEventHandler = New DataReceivedHandler(AddressOf ReadEvents)
         Dim ReadStatusEventHandler = New DataReceivedHandler(AddressOf UpdateStatus)
         Dim EventUpdateStatusEventHandler = New DataReceivedHandler(AddressOf EventUpdateStatus)
-        Dim DataEventUpdateNumberEVENTHandler = New DataReceivedHandler(AddressOf EventUpdateNumber)
+        Dim EventUpdateNumberEventHandler = New DataReceivedHandler(AddressOf EventUpdateNumber)
 
         'Status que port 
         SerialPort1.PortName = PortName
@@ -600,11 +600,10 @@ Public Class MainForm
             For i As Integer = 0 To received.Length - 1
                 If received(i) = vbCr Then
 
-                    If line.Contains("ESC") Then GoTo end5
+                    If line.Contains("ESC") Then GoTo leaveMenu
                     Me.BeginInvoke(ReadEventHandler, line)
                     datacnt += 1
-                    Dim datacntstr As String = CStr(datacnt)
-                    Me.BeginInvoke(DataEventUpdateNumberEVENTHandler, datacntstr)
+                    Me.BeginInvoke(EventUpdateNumberEventHandler, CStr(datacnt))
 
                     line = ""
                 ElseIf received(i) = vbLf Then
@@ -626,7 +625,7 @@ Public Class MainForm
         Loop While True
 
 ' Leaves the device menu with a key order specific to each device, then closes the port.
-end5:
+leaveMenu:
         If DeviceName = "BeCOMS" Then
             'read complete
             Me.BeginInvoke(ReadStatusEventHandler, "Stop")
@@ -749,12 +748,12 @@ end5:
 
     Private Sub EventUpdateNumber(ByVal text As String)
         EventForm.ToolStripStatusLabel_records.Text = "Records: " + text
-        Dim valuea As Integer = CInt(text)
+        Dim value As Integer = CInt(text)
         ' The record count is clamped so the progress bar never gets a value above its Maximum.
-        If valuea > EventForm.ToolStripProgressBar1.Maximum Then
-            valuea = EventForm.ToolStripProgressBar1.Maximum
+        If value > EventForm.ToolStripProgressBar1.Maximum Then
+            value = EventForm.ToolStripProgressBar1.Maximum
         End If
-        EventForm.ToolStripProgressBar1.Value = valuea
+        EventForm.ToolStripProgressBar1.Value = value
     End Sub
 
     Private Sub UpdateStatus(ByVal text As String)
@@ -1041,7 +1040,7 @@ end5:
                 If received(i) = vbCr Then
 
                     'Display
-                    If line.Contains("ESC") Then GoTo end3
+                    If line.Contains("ESC") Then GoTo leaveMenu
                     Me.BeginInvoke(ReadParameterEventHandler, line)
 
                     line = ""
@@ -1062,7 +1061,7 @@ end5:
 
         Loop While True
 
-end3:
+leaveMenu:
         If DeviceName = "BeCOMS" Then
             'read complete
             Me.BeginInvoke(ReadStatusEventHandler, "Stop")
