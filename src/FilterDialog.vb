@@ -30,11 +30,11 @@ Public Class FilterDialog
                         ' The event type is the 25 characters from offset 46; log lines of 71
                         ' characters or fewer carry no type and are never listed or shown.
                         tmpStr = tmpStr.Substring(46, 25)
-                        txt = CStr(ListBox1.SelectedItems.Item(k))
+                        txt = ListBox1.SelectedItems.Item(k)
                         ' Each list item starts with its 25-character type, followed by a tab and
                         ' the count, so the first 25 characters match a line to a selected type.
                         If tmpStr = txt.Substring(0, 25) Then
-                            EventForm.RichTextBox1.AppendText(Convert.ToString(MainForm.logs.Item(i)) & Chr(13) & Chr(10))
+                            EventForm.RichTextBox1.AppendText(Convert.ToString(MainForm.logs.Item(i)) & vbCrLf)
                         End If
                     End If
                 Next
@@ -54,7 +54,7 @@ Public Class FilterDialog
         MsgCount.Clear()
         For index As Integer = 0 To MainForm.logs.Count - 1
             exist = False
-            tmpStr = CStr(MainForm.logs.Item(index))
+            tmpStr = MainForm.logs.Item(index)
             If tmpStr.Length > 71 Then
                 tmpStr = tmpStr.Substring(46, 25)
                 If Msg.Count > 0 Then
@@ -70,7 +70,7 @@ Public Class FilterDialog
             End If
         Next
         For i As Integer = 0 To Msg.Count - 1
-            ListBox1.Items.Add(Convert.ToString(Msg(i)) + Chr(9) + Convert.ToString(MsgCount(i)))
+            ListBox1.Items.Add(Convert.ToString(Msg(i)) + vbTab + Convert.ToString(MsgCount(i)))
         Next
 
     End Sub
