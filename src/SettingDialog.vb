@@ -20,20 +20,7 @@ Public Class SettingDialog
     End Sub
 
     Private Sub SettingDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ComboBox1.Items.Clear()
-        ComboBox1.Items.Add("BeCOMS")
-        ComboBox1.Items.Add("SiCOMS")
-        ComboBox1.Items.Add("OQComs")
-        ComboBox1.Items.Add("CAN_Interface")
-        ComboBox1.Items.Add("SiCOMS_CAN")
-
-        ComboBox2.Items.Clear()
-        For Each sp As String In My.Computer.Ports.SerialPortNames
-            ComboBox2.Items.Add(sp)
-        Next
-
-        ComboBox2.Sorted = True
-
+        SettingDialog2.FillDeviceAndPortLists(ComboBox1, ComboBox2)
         If ComboBox3.SelectedIndex < 0 Then
             ComboBox3.SelectedIndex = 0
         End If

@@ -55,20 +55,27 @@ Public Class SettingDialog2
     End Sub
 
     Private Sub SettingDialog2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Clearing first keeps repeated loads from duplicating entries.
-        ComboBox1.Items.Clear()
-        ComboBox1.Items.Add("BeCOMS")
-        ComboBox1.Items.Add("SiCOMS")
-        ComboBox1.Items.Add("OQComs")
-        ComboBox1.Items.Add("CAN_Interface")
-        ComboBox1.Items.Add("SiCOMS_CAN")
+        FillDeviceAndPortLists(ComboBox1, ComboBox2)
+    End Sub
 
-        ComboBox2.Items.Clear()
+    ''' <summary>
+    ''' Lists the five device kinds and this machine's serial ports; SettingDialog uses it too.
+    ''' </summary>
+    Friend Shared Sub FillDeviceAndPortLists(ByVal devices As ComboBox, ByVal ports As ComboBox)
+        ' Clearing first keeps repeated loads from duplicating entries.
+        devices.Items.Clear()
+        devices.Items.Add("BeCOMS")
+        devices.Items.Add("SiCOMS")
+        devices.Items.Add("OQComs")
+        devices.Items.Add("CAN_Interface")
+        devices.Items.Add("SiCOMS_CAN")
+
+        ports.Items.Clear()
         For Each sp As String In My.Computer.Ports.SerialPortNames
-            ComboBox2.Items.Add(sp)
+            ports.Items.Add(sp)
         Next
 
-        ComboBox2.Sorted = True
+        ports.Sorted = True
     End Sub
 
 End Class
